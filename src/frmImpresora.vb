@@ -72,7 +72,7 @@ Partial Friend Class frmImpresora
 		End If
 		' The chart gets 70% of the width when the side table is shown, else 90%, and always 70%
 		' of the height. For example, an 850 x 1100 page with the table gives a 595 x 770 bitmap.
-		img = New Bitmap(PrinterWidth * IIf(tabla, 0.7, 0.9), PrinterHeight * 0.7)
+		img = New Bitmap(CInt(PrinterWidth * IIf(tabla, 0.7, 0.9)), CInt(PrinterHeight * 0.7))
 		
 		' The flag is True only while the chart is drawn into the bitmap.
 		imprimiendo = True

@@ -104,7 +104,7 @@ Private Const inc_pos As Integer = 0
             ChDir(CurDir())
             appdir = CurDir()
             ' Blocks BotonPulsado for about 1.4 s after start-up.
-            ultimo_ensayo = Timer + 1
+            ultimo_ensayo = Microsoft.VisualBasic.Timer + 1
             cargando = True
             RegistraExtension()
             CargarINI()
@@ -371,8 +371,8 @@ Private Const inc_pos As Integer = 0
     ''' </summary>
     Public Sub BotonPulsado()
         Static m As Boolean
-        If Timer < ultimo_ensayo + 0.4 Then Exit Sub
-        ultimo_ensayo = Timer
+        If Microsoft.VisualBasic.Timer < ultimo_ensayo + 0.4 Then Exit Sub
+        ultimo_ensayo = Microsoft.VisualBasic.Timer
 
         ' The static m makes the not-connected warning appear only once per session, whatever the
         ' answer.
@@ -409,7 +409,7 @@ Private Const inc_pos As Integer = 0
             ' Relies on añadirEnsayo having just pointed num_ensayo at the new row.
             InicioProceso(True)
             SiguienteNombre()
-            ultimo_ensayo = Timer
+            ultimo_ensayo = Microsoft.VisualBasic.Timer
             estado.Panels(3).Text = msg(96) 'Test comenzado
             If serie Then
                 Try
@@ -823,7 +823,7 @@ error_abrir:
     ''' </summary>
     Public Sub RedibujarGraficas(ByVal im As Image, ByVal gr As Graphics, Optional ByVal dibujar As Boolean = True)
         Dim t As Double
-        t = Timer
+        t = Microsoft.VisualBasic.Timer
         Inicializar(dibujar)
         total_ensayos = grd.Rows.Count
         If total_ensayos > 0 Then
