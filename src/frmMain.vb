@@ -318,7 +318,9 @@ Private Const inc_pos As Integer = 0
         mnDir_Click(eventSender, eventArgs)
     End Sub
 	Public Sub mnDir_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnDir.Click
-		
+        Dim carpeta As New FolderBrowserDialog
+        carpeta.SelectedPath = CurDir()
+        If carpeta.ShowDialog() = DialogResult.OK Then Cambiar_dir(carpeta.SelectedPath)
 	End Sub
 
 
@@ -1087,7 +1089,7 @@ cant_save:
             new_pct_start = Val(GetSetting("SpringAnalyzer", "test", "pct_start", "30"))
             new_pct_end = Val(GetSetting("SpringAnalyzer", "test", "pct_end", "70"))
 
-            dyno_name = GetSetting("SpringAnalyzer", "dyno", "dyno_name", "SpringAnalyzer-1")
+            dyno_name = GetSetting("SpringAnalyzer", "dyno", "machine_name", "SpringAnalyzer-1")
             pot_len = Val(GetSetting("SpringAnalyzer", "dyno", "pot_len", "150"))
             ' Position counts map over pot_len. With the default of 150, each count is about
             ' 0.1466.
@@ -1418,7 +1420,7 @@ Errr:
         If Not (im Is Nothing) Then
             If antx <= im.Width * 15 And Not (primero) Then
                 gr.DrawLine(pr, antx, anty, x, y)
-                gr.DrawEllipse(pr, x - 1, y - 1, 2, 2)
+                If ver_puntos Then gr.DrawEllipse(pr, x - 1, y - 1, 2, 2)
             End If
         End If
         antx = x
@@ -1600,7 +1602,7 @@ Errr:
     Private Sub grd_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grd.CellEnter
         If cargando Then Exit Sub
         If e.ColumnIndex < 0 Then Exit Sub
-        If grd.Columns(e.ColumnIndex).Name <> "coment" Then
+        If grd.Columns(e.ColumnIndex).Name <> "comment" Then
             cambios = False
         End If
     End Sub
@@ -1621,16 +1623,19 @@ Errr:
     End Sub
 
     ''' <summary>
-    ''' grd_rowindex comes from grd_CellMouseUp. It picks the test the context menu acts on.
+    ''' grd_rowindex is the row under the pointer, -1 on the column headers. It picks the test the
+    ''' context menu acts on.
     ''' </summary>
     Private Sub grd_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles grd.MouseUp
         If e.Button = System.Windows.Forms.MouseButtons.Right Then
+            grd_rowindex = grd.HitTest(e.X, e.Y).RowIndex
             If grd_rowindex >= 0 Then
                 num_ensayo = grd_rowindex
                 popup.Show(grd, e.Location)
             Else
                 Dim col As DataGridViewColumn
                 Dim mnu As ToolStripMenuItem
+                Dim columnas As New ContextMenuStrip
                 For Each col In grd.Columns
                     If col.Width > 0 Then
                         mnu = New ToolStripMenuItem
@@ -1638,10 +1643,17 @@ Errr:
                         mnu.Text = col.HeaderText
                         mnu.CheckOnClick = True
                         mnu.Checked = col.Visible
+                        AddHandler mnu.CheckedChanged, AddressOf mnuColumna_CheckedChanged
+                        columnas.Items.Add(mnu)
                     End If
                 Next
+                columnas.Show(grd, e.Location)
             End If
         End If
+    End Sub
+
+    Private Sub mnuColumna_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        grd.Columns(sender.Name).Visible = sender.Checked
     End Sub
 
     Private Sub grd_CellMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles grd.CellMouseUp
