@@ -39,6 +39,7 @@ Private Const inc_pos As Integer = 0
 	Dim pos_ini, force_ini, pos_fin, force_fin As Single
     Dim pos_c_ini, pos_c_fin As Long
     Dim grd_rowindex As Integer
+    Dim columnas As ContextMenuStrip
 	
 	Dim pv As Pen = New Pen(Color.Green)
 	Dim pa As Pen = New Pen(Color.Blue)
@@ -258,7 +259,7 @@ Private Const inc_pos As Integer = 0
             If Err.Number Then Exit Sub
             If .FileName = "" Then Exit Sub
             On Error GoTo 0
-            filen = .FileName
+            filen = Replace(.FileName, "/", "\")
             While InStr(filen, "\")
                 ext = InStr(filen, "\")
                 filen = Mid(filen, ext + 1)
@@ -853,9 +854,10 @@ error_abrir:
     End Sub
     ''' <summary>
     ''' The folder part of the name becomes the current directory. Later saves therefore go to this
-    ''' folder.
+    ''' folder. A "/" separator, as Mono's dialogs give, counts as "\".
     ''' </summary>
     Private Sub CargarEnsayo(ByRef filename As String)
+        filename = Replace(filename, "/", "\")
         Dim ch1 As Integer
         Dim aux As String = filename
         Dim path As String
@@ -1579,7 +1581,7 @@ Errr:
             If Err.Number Then Exit Sub
             If .FileName = "" Then Exit Sub
             On Error GoTo 0
-            filen = .FileName
+            filen = Replace(.FileName, "/", "\")
             While InStr(filen, "\")
                 ext = InStr(filen, "\")
                 filen = Mid(filen, ext + 1)
@@ -1635,7 +1637,7 @@ Errr:
             Else
                 Dim col As DataGridViewColumn
                 Dim mnu As ToolStripMenuItem
-                Dim columnas As New ContextMenuStrip
+                columnas = New ContextMenuStrip
                 For Each col In grd.Columns
                     If col.Width > 0 Then
                         mnu = New ToolStripMenuItem

@@ -21,7 +21,10 @@ Partial Public Class frmRunning
     Private Sub frmRunning_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         modulo.CambiarIdioma(Me)
         ' The start command goes out once per load, after captions are translated.
-        modulo.com.Write("Z")
+        Try
+            modulo.com.Write("Z")
+        Catch ex As Exception
+        End Try
     End Sub
 
 	Private Sub tmrRPM_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles tmrRPM.Tick
