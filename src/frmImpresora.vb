@@ -334,6 +334,7 @@ Partial Friend Class frmImpresora
 		'sustituir preview por una versión nueva
 		ppv.Document = Nothing 'la pone a null, si no...error
 		ppv.Document = doc
+		ppv.InvalidatePreview()
 		
 		
 	End Sub

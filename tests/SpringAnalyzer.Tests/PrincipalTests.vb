@@ -28,7 +28,7 @@ Public Class PrincipalTests
     Public Sub CtrlZShowsAndHidesTheSampleMarkers()
         Limpiar()
         Abrir(EscribirSpr("PUNTOS", 2, 60))
-        Dim trazo = Color.FromArgb(255, 50, 0)
+        Dim trazo = Function(c As Color) c.ToArgb() = Color.FromArgb(255, 50, 0).ToArgb()
         Dim pulsar = Sub() EnUI(Sub() Llamar("frmMain_KeyDown", Main, New KeyEventArgs(Keys.Z Or Keys.Control)))
         Dim sin = EnUI(Function() Pixeles(Main.curva.Image, trazo))
         pulsar()

@@ -147,13 +147,13 @@ Friend Module Programa
              End Sub)
     End Sub
 
-    ''' <summary>Counts the pixels of one colour in an image.</summary>
-    Public Function Pixeles(ByVal im As Image, ByVal c As Color) As Integer
+    ''' <summary>Counts the pixels of an image whose colour passes the test.</summary>
+    Public Function Pixeles(ByVal im As Image, ByVal es As Func(Of Color, Boolean)) As Integer
         Pixeles = 0
         Dim b As New Bitmap(im)
         For x = 0 To b.Width - 1
             For y = 0 To b.Height - 1
-                If b.GetPixel(x, y).ToArgb() = c.ToArgb() Then Pixeles += 1
+                If es(b.GetPixel(x, y)) Then Pixeles += 1
             Next
         Next
     End Function
