@@ -390,6 +390,8 @@ Private Const inc_pos As Integer = 0
             Dim f As frmData = frmData.DefInstance
             f.ensayo = -1 'nuevo
             f.ShowDialog()
+            ' frmData ends by hiding itself, after which Mono leaves this window disabled.
+            Me.Enabled = True
             If f.abortar Then Exit Sub
             f = Nothing
 
@@ -1506,6 +1508,7 @@ Errr:
             .ensayo = num_ensayo
             .ShowDialog()
         End With
+        Me.Enabled = True
     End Sub
     ''' <summary>
     ''' A one-shot delay: chkLine_Click enables this timer, and the tick turns it off before

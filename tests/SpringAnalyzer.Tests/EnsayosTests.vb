@@ -92,6 +92,7 @@ Public Class EnsayosTests
              End Sub)
         Assert.Equal("EDITADO first|second 120 6  2.5  20 21.0 80 84.0",
                      Fila(0, "name", "comment", "spring_len", "coil_count", "wire_dia", "pct_start", "start_pos", "pct_end", "end_pos"))
+        Assert.True(EnUI(Function() Main.Enabled))
     End Sub
 
     <Fact>

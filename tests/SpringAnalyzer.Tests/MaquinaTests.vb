@@ -15,6 +15,7 @@ Public Class MaquinaTests
     <Fact>
     Public Sub RunRecordsStrokesStopsPast99PercentSavesAndFindsTheRate()
         Limpiar()
+        EnUI(Sub() Campo("conectado") = False) ' no machine: the program asks before it starts
         Thread.Sleep(1500) ' a press in the first 1.4 s after the start is ignored
         Dim preguntas As New List(Of String)
         Dim vueltas As String = Nothing
@@ -22,7 +23,13 @@ Public Class MaquinaTests
         EnUI(Sub()
                  Guion(Responder(DialogResult.Yes, preguntas),
                        Con(Of frmData)(Sub(f)
+                                           ' The program's default spring: 100 mm, 5 coils of 3 mm wire, 30 % to 70 %.
                                            f.txtTestName.Text = "REC"
+                                           f.txtSpringLenght.Text = "100"
+                                           f.txtCount.Text = "5"
+                                           f.txtWireDiameter.Text = "3"
+                                           f.txtStart.Text = "30"
+                                           f.txtEnd.Text = "70"
                                            f.cmdEmpezar.PerformClick()
                                        End Sub),
                        Con(Of frmRunning)(Sub(f)

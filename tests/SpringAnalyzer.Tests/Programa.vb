@@ -31,7 +31,7 @@ Friend Module Programa
         If Not hecho.AsyncWaitHandle.WaitOne(60000) Then
             ui.BeginInvoke(New MethodInvoker(AddressOf CerrarDialogos))
             hecho.AsyncWaitHandle.WaitOne(10000)
-            Throw New TimeoutException("a dialog stayed open")
+            Throw New TimeoutException("a dialog stayed open: " & abiertos)
         End If
         If err Is Nothing Then err = fallo
         fallo = Nothing
@@ -71,7 +71,10 @@ Friend Module Programa
         reloj.Start()
     End Sub
 
+    Private abiertos As String
+
     Private Sub CerrarDialogos()
+        abiertos = String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(x) x.Name & If(x.Visible, "", " (hidden)")))
         For Each fm In Application.OpenForms.Cast(Of Form).Where(Function(x) x IsNot principal).ToList()
             fm.Close()
         Next
