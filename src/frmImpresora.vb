@@ -65,7 +65,7 @@ Partial Friend Class frmImpresora
 			' If the logo fails to load, the message is shown and the DrawImage that follows also
 			' fails and is skipped, so the page still prints without a logo.
 			On Error Resume Next
-			Dim Img2 As Image = Image.FromFile(appdir & "\logo.gif")
+			Dim Img2 As Image = Image.FromFile(IO.Path.Combine(appdir, "logo.gif"))
 			If Err.Number Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
 			gr.DrawImage(Img2, 0, 0)
 			On Error GoTo 0
@@ -273,6 +273,8 @@ Partial Friend Class frmImpresora
 		
 		' Preview and printer share the same document, so both run the same PrintPage code.
 		ppv.Document = doc
+		' The preview may leave its own controller on the document; this one prints.
+		doc.PrintController = New StandardPrintController
 		ppv.Document.Print()
 		
 	End Sub

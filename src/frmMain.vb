@@ -285,7 +285,9 @@ Private Const inc_pos As Integer = 0
 		ElseIf total_ensayos = 1 Then 
 			mnNuevo_Click(mnNuevo, New System.EventArgs())
 		Else
+            cargando = True
             grd.Rows.RemoveAt(num_ensayo)
+            cargando = False
             ensayos.Remove(num_ensayo + 1)
 			total_ensayos = total_ensayos - 1
 			' Keeps the selection on a valid row after the last one is removed.

@@ -49,9 +49,12 @@ Public Class EnsayosTests
         Dim preguntas As New List(Of String)
         Dim estado = Function() EnUI(Function() String.Join(" ", Main.grd.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("name").Value))) & " / " &
                                          String.Join(" ", modulo.ensayos.Cast(Of Single(,)).Select(Function(c) CStr(c(2, 1)))))
+        ' UNO's name is the current cell, in edit as a click leaves it, when the popup's Remove is chosen.
         EnUI(Sub()
+                 Main.grd.CurrentCell = Main.grd.Item("name", 0)
+                 Main.grd.BeginEdit(False)
                  modulo.num_ensayo = 0
-                 Main.mnQuitar_Click(Nothing, EventArgs.Empty)
+                 Llamar("pmRemove_Click", Nothing, EventArgs.Empty)
              End Sub)
         Assert.Equal("DOS TRES / 3 4", estado())
         Assert.True(IO.File.Exists(IO.Path.Combine(Datos, "UNO.spr")))

@@ -9,7 +9,6 @@ Public Class ImpresionTests
         Limpiar()
         Abrir(EscribirSpr("IMPRESO", 2, 60))
         Dim pagina = Function(numerica As Short) EnUI(Function()
-                                                          modulo.logo = 0
                                                           modulo.tabla = numerica
                                                           Dim f As New frmImpresora
                                                           f.doc.DefaultPageSettings.Landscape = False
@@ -51,12 +50,23 @@ Public Class ImpresionTests
                            zoom.Add(f.lblZoom.Text)
                            f.cmdLandscape.PerformClick()
                            zoom.Add(f.doc.DefaultPageSettings.Landscape.ToString())
+                           ' Print, with the print dialog answered, sends the page to the printer, not the preview.
+                           Dim pagina As String = Nothing
+                           AddHandler f.doc.PrintPage, Sub(s, e) pagina = If(f.doc.PrintController.IsPreview, "preview", "printer")
+                           Guion(Function()
+                                     Dim d = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso x.GetType.Name = "DialogForm")
+                                     If d Is Nothing Then Return False
+                                     d.AcceptButton.PerformClick()
+                                     Return True
+                                 End Function)
+                           f.cmdImprimir.PerformClick()
+                           zoom.Add(pagina)
                            f.Close()
                            Return True
                        End Function)
                  Main.mnPreview_Click(Nothing, EventArgs.Empty)
              End Sub)
-        Assert.Equal({"90.0%", "180.0%", "90.0%", (apaisado = 0).ToString()}, zoom)
+        Assert.Equal({"90.0%", "180.0%", "90.0%", (apaisado = 0).ToString(), "printer"}, zoom)
         modulo.apaisado = apaisado
     End Sub
 End Class

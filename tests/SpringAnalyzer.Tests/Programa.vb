@@ -80,10 +80,10 @@ Friend Module Programa
         Next
     End Sub
 
-    ''' <summary>A step that acts on the open form of type F once it is shown.</summary>
+    ''' <summary>A step that acts on the open form of type F once it is shown and its Activated event has run.</summary>
     Public Function Con(Of F As Form)(ByVal accion As Action(Of F)) As Func(Of Boolean)
         Return Function()
-                   Dim fm = Application.OpenForms.OfType(Of F).FirstOrDefault(Function(x) x.Visible)
+                   Dim fm = Application.OpenForms.OfType(Of F).FirstOrDefault(Function(x) x.Visible AndAlso x Is Form.ActiveForm)
                    If fm Is Nothing Then Return False
                    accion(fm)
                    Return True
