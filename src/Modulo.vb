@@ -4,6 +4,7 @@ Module modulo
     Public Const fecha_software As String = "OCT-28-2013"
 
     Public Const HKEY_CLASSES_ROOT As Integer = &H80000000
+    Public Const REG_SZ As Integer = 1
     Public WithEvents com As New Rs232
     Public valorX As Long
     Public idioma As String
@@ -86,15 +87,20 @@ Module modulo
     Declare Function RegDeleteKey Lib "advapi32.dll" Alias "RegDeleteKeyA" (ByVal hKey As Integer, ByVal lpSubKey As String) As Integer
 
     Public Sub RegistraExtension()
-        RegSetValue(HKEY_CLASSES_ROOT, ".shk", 0, "shk", 0)
-        RegSetValue(HKEY_CLASSES_ROOT, "shk", 0, "Ensayo de amortiguadores", 0)
+        RegSetValue(HKEY_CLASSES_ROOT, ".shk", REG_SZ, "shk", 0)
+        RegSetValue(HKEY_CLASSES_ROOT, "shk", REG_SZ, "Ensayo de amortiguadores", 0)
         ' Paths use the current directory at the time of the call.
-        RegSetValue(HKEY_CLASSES_ROOT, "shk\DefaultIcon", 0, CurDir() & "\prilavik.ico", 0)
-        RegSetValue(HKEY_CLASSES_ROOT, "shk\shell\open\command", 0, CurDir() & "\ShockAnalizer.exe %1", 0)
+        RegSetValue(HKEY_CLASSES_ROOT, "shk\DefaultIcon", REG_SZ, CurDir() & "\prilavik.ico", 0)
+        RegSetValue(HKEY_CLASSES_ROOT, "shk\shell\open\command", REG_SZ, CurDir() & "\ShockAnalizer.exe %1", 0)
     End Sub
 
     Public Sub DesRegistraExtension()
         RegDeleteKey(HKEY_CLASSES_ROOT, ".shk")
+        ' A key that still has subkeys is not deleted, so the subkeys go first.
+        RegDeleteKey(HKEY_CLASSES_ROOT, "shk\shell\open\command")
+        RegDeleteKey(HKEY_CLASSES_ROOT, "shk\shell\open")
+        RegDeleteKey(HKEY_CLASSES_ROOT, "shk\shell")
+        RegDeleteKey(HKEY_CLASSES_ROOT, "shk\DefaultIcon")
         RegDeleteKey(HKEY_CLASSES_ROOT, "shk")
     End Sub
 
@@ -206,7 +212,7 @@ Module modulo
                 str_pos = "mm"
                 dec_pos = 1
             Case 1 ' lb - in
-                coef_force = 2.22727556
+                coef_force = 2.20462262
                 str_force = "Lbs"
                 coef_pos = 0.03937008
                 str_pos = "in"
@@ -350,9 +356,12 @@ salir:
     End Function
 
     Public Sub SaveWindow(ByVal f As Form)
-        ' Format is "Left,Top,Width,Height,WindowState".
+        ' Format is "Left,Top,Width,Height,WindowState". A minimized window stands off screen, so
+        ' the place it is restored to is stored.
+        Dim r As Rectangle = f.Bounds
+        If f.WindowState = FormWindowState.Minimized Then r = f.RestoreBounds
         SaveSetting("ShockAnalyzer", f.Name, "window", _
-                    f.Left & "," & f.Top & "," & f.Width & "," & f.Height & "," & f.WindowState)
+                    r.Left & "," & r.Top & "," & r.Width & "," & r.Height & "," & f.WindowState)
     End Sub
 
     ''' <summary>
@@ -373,7 +382,7 @@ salir:
         n = final - inicio
         ' With an empty or reversed range, a and b keep whatever the caller passed in.
         If n <= 0 Then Exit Sub
-        ' i here is the module-level counter that CargarColor also uses, not a local.
+        Dim i As Integer
         For i = inicio To final - 1
             x = canal(i, 0) * coef_pos - preload
             y = canal(i, 1) * coef_force

@@ -38,6 +38,9 @@ Public Class frmAuto
         lblStatus.Font = Me.Font
         lblStatus.ForeColor = Color.Black
         modulo.running = False
+        ' A detection just made must not close the form, nor slow the scan, when it starts over.
+        salir = False
+        Timer1.Interval = 1500
         ' i is also the loop counter above and ends at the port count, so it must be reset here.
         i = 0
         siguiente_puerto()

@@ -66,7 +66,7 @@ Friend Class frmConfiguracion
             txtDyno.Text = "ShockAnalyzer-1"
         End If
         dyno_name = txtDyno.Text
-        pot_len = CSng(txtPotentiometer.Text)
+        pot_len = Val(txtPotentiometer.Text)
         ' Position scale per count, e.g. pot_len 100 gives 100 / 1023, about 0.0978.
         scale_ch_pos = pot_len / 1023
         idioma = cmbIdioma.Text

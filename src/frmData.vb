@@ -62,8 +62,8 @@ Friend Class frmData
                 txtSpringLenght.Text = .Cells("spring_len").Value
                 txtCount.Text = .Cells("coil_count").Value
                 txtWireDiameter.Text = .Cells("wire_dia").Value
-                txtStart.Text = test_pct_start
-                txtEnd.Text = test_pct_end
+                txtStart.Text = .Cells("pct_start").Value
+                txtEnd.Text = .Cells("pct_end").Value
                 cmdEmpezar.Text = msg(79)
                 chkBorrar.Visible = False
                 ' An edited test shows its own stored units. A new test uses str_pos.

@@ -68,6 +68,7 @@ Partial Friend Class frmImpresora
 			Dim Img2 As Image = Image.FromFile(IO.Path.Combine(appdir, "logo.gif"))
 			If Err.Number Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
 			gr.DrawImage(Img2, 0, 0)
+			Img2.Dispose()
 			On Error GoTo 0
 		End If
 		' The chart gets 70% of the width when the side table is shown, else 90%, and always 70%
@@ -81,6 +82,7 @@ Partial Friend Class frmImpresora
 		' The chart is offset 5% from the left and 12% from the top, which leaves the band above
 		' it for the logo.
 		gr.DrawImage(img, CSng(PrinterWidth * 0.05), CSng(PrinterHeight * 0.12))
+		img.Dispose()
 		
 		'print all the values
 		TablaValores()
@@ -122,7 +124,7 @@ Partial Friend Class frmImpresora
 		currentY = currentY + incY
 		
 		' With no table, only the header is printed.
-		If tabla = 0 Then Exit Sub
+		If tabla = 0 Then fuente.Dispose() : fuente_bold.Dispose() : pen.Dispose() : Exit Sub
 		
 		anterior = currentY
 		gr.DrawLine(pen, b_left, currentY, b_left + 230, currentY)
@@ -139,6 +141,7 @@ Partial Friend Class frmImpresora
 		' With no tests, a single message replaces the rows and nothing below it is printed.
 		If total_ensayos = 0 Then
 			gr.DrawString(msg(82), fuente, Brushes.Black, b_left, currentY)
+			fuente.Dispose() : fuente_bold.Dispose() : pen.Dispose()
 			Exit Sub
 		End If
 		
@@ -227,7 +230,7 @@ Partial Friend Class frmImpresora
 		gr.DrawLine(pen, b_left + 95, anterior + incY, b_left + 95, currentY)
 		gr.DrawLine(pen, b_left + 190, anterior, b_left + 190, currentY)
 		gr.DrawLine(pen, b_left, currentY, b_left + 190, currentY)
-		
+		fuente.Dispose() : fuente_bold.Dispose() : pen.Dispose()
 		
 	End Sub
 	

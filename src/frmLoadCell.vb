@@ -46,7 +46,12 @@ Public Class frmLoadCell
     Private Sub frmLoadCell_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim Shift As Short = eventArgs.KeyData \ &H10000
-        If KeyCode = System.Windows.Forms.Keys.Escape Then Close()
+        If KeyCode = System.Windows.Forms.Keys.Escape Then
+            ' Leaving without OK also ends the live readings, as OK does.
+            test = False
+            If serie Then com.Write("S")
+            Close()
+        End If
 
     End Sub
     Private Sub chkInvert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkInvert.Click

@@ -149,6 +149,8 @@ Private Const inc_pos As Integer = 0
         Else
             grd.Columns.Add(nombre, texto)
             With grd.Columns(nombre)
+                ' Rows stay in the order of the tests' samples, so a header click does not sort them.
+                .SortMode = DataGridViewColumnSortMode.NotSortable
                 If noeditable Then
                     .ReadOnly = True
                     .CellTemplate.Style.BackColor = Color.LightGray
@@ -582,6 +584,7 @@ error_abrir:
         With Me
             If curva.Width = 0 Or curva.Height = 0 Then Exit Sub
             If im Is Nothing Then
+                If Not .curva.Image Is Nothing Then .curva.Image.Dispose()
                 .curva.Image = New Bitmap(curva.Width, .curva.Height)
                 im = curva.Image
             End If
@@ -591,7 +594,7 @@ error_abrir:
             g = Graphics.FromImage(im)
             fnt = New Font("Times", 8.25!, FontStyle.Regular)
             ' During loading, a blank bitmap is created, but nothing is drawn on it.
-            If cargando Then Exit Sub
+            If cargando Then g.Dispose() : fnt.Dispose() : Exit Sub
             Me.Cursor = Cursors.WaitCursor
             ax = (im.Width - ox)
             ' Zero force sits at 90% of the height. Grid lines are mirrored below it, so negative
@@ -604,7 +607,7 @@ error_abrir:
             End If
             ' escalaX stays 0 until CalcularEscalas has run once, so a first call with dibujar
             ' False draws nothing.
-            If escalaX = 0 Then Exit Sub
+            If escalaX = 0 Then g.Dispose() : fnt.Dispose() : Exit Sub
 
             Dim pas As Single
             pv.DashStyle = Drawing2D.DashStyle.Dot
@@ -645,6 +648,7 @@ error_abrir:
             g.DrawLine(pv, ox, 0, ox, ay * 2)
             g.DrawLine(pv, ml, ay, im.Width - ml, ay)
             RedibujarGraficas(im, g, dibujar)
+            g.Dispose() : fnt.Dispose()
             Me.Cursor = Cursors.Default
         End With
     End Sub
@@ -663,6 +667,7 @@ error_abrir:
         Dim static_HL As Byte
         Dim buffer() As Byte
         Dim ch As String
+        Dim hasta As Date
         Try
             With com
                 .Timeout = 1
@@ -684,8 +689,11 @@ error_abrir:
                                     Case 35
                                         n = -1 'como si no hubiera entrado
                                         ch = Chr(buffer(0))
+                                        ' A line cut before its enter is given up after a second.
+                                        hasta = Now.AddSeconds(1)
                                         Do
                                             Do While .Read(1) = -1 'esperar hasta que haya chars hasta el enter
+                                                If Now > hasta Then Exit Sub
                                             Loop
                                             If UBound(buffer) < 0 Then Exit Sub
                                             buffer = com.InputStream
@@ -768,6 +776,8 @@ error_abrir:
                     ' That call is ignored during the first 0.4 s after the start.
                     If contador > UBound(canal) Or pos_pct > 99 Then
                         BotonPulsado()
+                        ' Once the test has ended, canal holds a saved test and takes no sample.
+                        If Not running Then Exit Sub
                     End If
                     ' After a stroke passes pct_end, recording pauses until the position is back
                     ' at or below pct_start. Only then does the next stroke begin.
@@ -820,7 +830,7 @@ error_abrir:
             eco = True
             conectado = True
             ActualizaImgConexion(True)
-            fauto.version = texto
+            If Not fauto Is Nothing Then fauto.version = texto
         End If
 
 	End Sub
@@ -1118,7 +1128,7 @@ cant_save:
 
     ''' <summary>
     ''' scale_ch_pos is written, but CargarINI always recomputes it from pot_len. Column widths are
-    ''' stored as "col" plus the column index.
+    ''' stored under the column's name, 0 for a hidden column.
     ''' </summary>
     Public Sub GuardarINI()
         With Me
@@ -1155,7 +1165,7 @@ cant_save:
         End With
         Dim i As Short
         For i = 0 To grd.Columns.Count - 1
-            SaveSetting("SpringAnalyzer", "columns", "col" & CStr(i), Str(grd.Columns(i).Width))
+            SaveSetting("SpringAnalyzer", "columns", grd.Columns(i).Name, Str(IIf(grd.Columns(i).Visible, grd.Columns(i).Width, 0)))
         Next
     End Sub
     ''' <summary>
@@ -1422,6 +1432,7 @@ Errr:
         x = ((pos * escalaX) + ox)
         y = (ay - force * escala_celula)
         yk = (ay - k * escala_K)
+        Dim propio As Boolean = im Is Nothing
         If im Is Nothing Then im = curva.Image : gr = Graphics.FromImage(im)
         If Not (im Is Nothing) Then
             If antx <= im.Width * 15 And Not (primero) Then
@@ -1453,6 +1464,7 @@ Errr:
                 gr.DrawString(redondeo(pos_fin, 1) & "%", fnt, Brushes.Red, x - 10, y - 16)
             End If
         End If
+        If propio Then gr.Dispose()
         primero = False
         contador = contador + 1
     End Sub
@@ -1501,6 +1513,8 @@ Errr:
     Private Sub grd_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles grd.KeyDown
         Select Case e.KeyCode
             Case System.Windows.Forms.Keys.Delete
+                ' The selected row is the test to delete; a redraw leaves num_ensayo on the last.
+                If Not grd.CurrentRow Is Nothing Then num_ensayo = grd.CurrentRow.Index
                 mnBorrar_Click(mnBorrar, New System.EventArgs())
 
         End Select
@@ -1558,6 +1572,7 @@ Errr:
     Private Sub frmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         If Not (Me.Visible) Then Exit Sub
         If (curva.Width = 0) Or (curva.Height = 0) Then Exit Sub
+        If Not curva.Image Is Nothing Then curva.Image.Dispose()
         curva.Image = Nothing
         DibujaCuadricula()
     End Sub

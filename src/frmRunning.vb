@@ -44,9 +44,9 @@ Partial Public Class frmRunning
 		txtForce.Text = cell_kg_filtered
         txtVuelta.Text = vuelta
         lblsemaforo.BackColor = IIf(estado_vuelta, Drawing.Color.LightGreen, Drawing.Color.Red)
-        lblVelocidad.Width = velocidad
         ' Speed is capped at 100, and the bar turns red above 50.
         If velocidad > 100 Then velocidad = 100
+        lblVelocidad.Width = velocidad
         lblVelocidad.BackColor = IIf(velocidad > 50, Drawing.Color.Red, Drawing.Color.LightGreen)
         ' The bar loses one unit per refresh, so it shrinks toward zero unless velocidad is raised
         ' again.

@@ -120,7 +120,10 @@ Friend Class reloj
         Catch ex As Exception
 
         End Try
+        g.Dispose()
 
+        ' The frame drawn last time is released as this one replaces it.
+        If Not BackgroundImage Is Nothing Then BackgroundImage.Dispose()
         BackgroundImage = bmpf
 
 
@@ -136,7 +139,9 @@ Friend Class reloj
 
         g.Clear(Color.LightGray)
         Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(reloj))
-        g.DrawImage(CType(resources.GetObject("$this.BackgroundImage"), System.Drawing.Bitmap), 0, 0)
+        Dim fondo As Bitmap = CType(resources.GetObject("$this.BackgroundImage"), System.Drawing.Bitmap)
+        g.DrawImage(fondo, 0, 0)
+        fondo.Dispose()
 
         f = New Font("Microsoft Sans Serif", 8.25, FontStyle.Bold)
 
@@ -155,15 +160,17 @@ Friend Class reloj
 
         g.DrawString(m_texto0, f, Brushes.Black, ox - 40, 46)
         g.DrawString(m_texto1, f, Brushes.Black, ox - 40, 118)
+        f.Dispose()
+        g.Dispose()
     End Sub
 
 
     Private Sub reloj_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Runs after property values set by the parent, so these defaults replace them.
-        m_max = 5000
-        m_value = 0
-        m_texto0 = "RPM"
-        m_texto1 = "Force"
+        ' Runs after property values set by the parent, so only those left unset get a default.
+        If m_max = 0 Then m_max = 5000
+        If m_value Is Nothing Then m_value = 0
+        If m_texto0 Is Nothing Then m_texto0 = "RPM"
+        If m_texto1 Is Nothing Then m_texto1 = "Force"
 
     End Sub
 End Class

@@ -49,6 +49,10 @@ Public Class EnsayosTests
         Dim preguntas As New List(Of String)
         Dim estado = Function() EnUI(Function() String.Join(" ", Main.grd.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("name").Value))) & " / " &
                                          String.Join(" ", modulo.ensayos.Cast(Of Single(,)).Select(Function(c) CStr(c(2, 1)))))
+        ' A click on the Name header leaves the rows in step with the samples.
+        EnUI(Sub() Main.grd.GetType.GetMethod("OnColumnHeaderMouseClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Main.grd,
+                     {New DataGridViewCellMouseEventArgs(Main.grd.Columns("name").Index, -1, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))}))
+        Assert.Equal("UNO DOS TRES / 2 3 4", estado())
         ' UNO's name is the current cell, in edit as a click leaves it, when the popup's Remove is chosen.
         EnUI(Sub()
                  Main.grd.CurrentCell = Main.grd.Item("name", 0)
@@ -58,13 +62,16 @@ Public Class EnsayosTests
              End Sub)
         Assert.Equal("DOS TRES / 3 4", estado())
         Assert.True(IO.File.Exists(IO.Path.Combine(Datos, "UNO.spr")))
+        ' DOS is selected and Delete pressed after a redraw, which leaves num_ensayo on TRES.
         EnUI(Sub()
-                 modulo.num_ensayo = 0
+                 Main.grd.CurrentCell = Main.grd.Item("name", 0)
+                 Llamar("redibujar")
                  Guion(Responder(DialogResult.Yes, preguntas))
-                 Main.mnBorrar_Click(Nothing, EventArgs.Empty)
+                 Llamar("grd_KeyDown", Main.grd, New KeyEventArgs(Keys.Delete))
              End Sub)
         Assert.Equal("TRES / 4", estado())
         Assert.False(IO.File.Exists(IO.Path.Combine(Datos, "DOS.spr")))
+        Assert.True(IO.File.Exists(IO.Path.Combine(Datos, "TRES.spr")))
         ' New asks about each changed row by name; No leaves its file alone.
         EnUI(Sub()
                  Main.grd.Item("changed", 0).Value = "*"
@@ -79,8 +86,15 @@ Public Class EnsayosTests
     Public Sub EditWritesNameCommentLengthsAndPercentagesBackIntoTheRow()
         Limpiar()
         Abrir(EscribirSpr("EDITAR", 2, 40))
+        Dim mostrado As String = Nothing
         EnUI(Sub()
-                 Guion(Con(Of frmData)(Sub(f)
+                 ' Percentages typed in the grid, which the last replay has not seen.
+                 Main.grd.Item("pct_start", 0).Value = "25"
+                 Main.grd.Item("pct_end", 0).Value = "75"
+                 ' The step waits until Activated has filled the dialog from the row.
+                 Guion(Function() Application.OpenForms.OfType(Of frmData).Any(Function(x) x.txtTestName.Text = "EDITAR"),
+                       Con(Of frmData)(Sub(f)
+                                           mostrado = f.txtStart.Text & " " & f.txtEnd.Text
                                            f.txtTestName.Text = "EDITADO"
                                            f.txtComment.Text = "first" & vbCrLf & "second"
                                            f.txtSpringLenght.Text = "120"
@@ -93,6 +107,7 @@ Public Class EnsayosTests
                  modulo.num_ensayo = 0
                  Llamar("pmEdit_Click", Nothing, EventArgs.Empty)
              End Sub)
+        Assert.Equal("25 75", mostrado)
         Assert.Equal("EDITADO first|second 120 6  2.5  20 21.0 80 84.0",
                      Fila(0, "name", "comment", "spring_len", "coil_count", "wire_dia", "pct_start", "start_pos", "pct_end", "end_pos"))
         Assert.True(EnUI(Function() Main.Enabled))
@@ -147,6 +162,15 @@ Public Class EnsayosTests
                       guardado("main", "landscape"), guardado("main", "invert_cell"), guardado("main", "maxlength"),
                       guardado("main", "position_step"), guardado("main", "language"), guardado("color", "color00")})
         Assert.Equal("K factor (Lbs/in)", EnUI(Function() Main.grd.Columns("averageK").HeaderText))
+        ' An empty potentiometer length is read as 0, and the form still closes and stores.
+        EnUI(Sub()
+                 Guion(Con(Of frmConfiguracion)(Sub(f)
+                                                    f.txtPotentiometer.Text = ""
+                                                    f.cmdAceptar.PerformClick()
+                                                End Sub))
+                 Main.mnConfiguracion_Click(Nothing, EventArgs.Empty)
+             End Sub)
+        Assert.Equal(" 0", guardado("dyno", "pot_len"))
         ' The next start reads the machine name back.
         EnUI(Sub()
                  modulo.dyno_name = ""

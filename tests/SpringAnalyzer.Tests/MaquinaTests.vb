@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports System.Threading
 Imports SpringAnalyzer
 
@@ -78,5 +79,16 @@ Public Class MaquinaTests
         Assert.Equal("0.100000", factor)
         Assert.Equal(" .1", GetSetting("SpringAnalyzer", "dyno", "scale_ch_cell"))
         Assert.Equal(" 32000", GetSetting("SpringAnalyzer", "dyno", "zero_cell"))
+        ' Escape leaves the wizard without OK, and the live readings end as well.
+        EnUI(Sub()
+                 Guion(Function()
+                           Dim f = Application.OpenForms.OfType(Of frmLoadCell).FirstOrDefault(Function(x) x.Visible)
+                           If f Is Nothing Then Return False
+                           GetType(frmLoadCell).GetMethod("frmLoadCell_KeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, {f, New KeyEventArgs(Keys.Escape)})
+                           Return True
+                       End Function)
+                 Llamar("cmdMenu_9_Click", Nothing, EventArgs.Empty)
+             End Sub)
+        Assert.False(modulo.test)
     End Sub
 End Class

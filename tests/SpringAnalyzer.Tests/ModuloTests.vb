@@ -66,6 +66,7 @@ Public Class ModuloTests
         modulo.ConstantesEscalas()
         Assert.Equal("Lbs/in", modulo.str_K)
         Assert.Equal(0.03937008F, modulo.coef_pos)
+        Assert.Equal(2.2046, modulo.coef_force, 4)
         modulo.units = 7
         modulo.ConstantesEscalas()
         Assert.Equal("Lbs/in", modulo.str_K)

@@ -48,6 +48,13 @@ Public Class SerieTests
             End While
             Assert.Equal({512L, 31000L}, {modulo.position, modulo.cell})
             Assert.Equal(modulo.msg(61), EnUI(Function() Main.estado.Panels(3).Text))
+            ' An identification line cut before its enter, as when the cable is pulled, leaves the
+            ' window answering.
+            Dim cortada = Text.Encoding.ASCII.GetBytes("#SPR cut")
+            write(fd, cortada, New IntPtr(cortada.Length))
+            Threading.Thread.Sleep(700)
+            Assert.True(Main.BeginInvoke(New MethodInvoker(Sub()
+                                                           End Sub)).AsyncWaitHandle.WaitOne(5000))
             EnUI(Sub()
                      modulo.com.Write("S")
                      modulo.com.Close()
