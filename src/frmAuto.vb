@@ -7,7 +7,7 @@ Public Class frmAuto
 
     Public version As String
 
-    Private Sub frmCom_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmAuto_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         inicio()
     End Sub
 

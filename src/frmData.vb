@@ -304,7 +304,7 @@ Friend Class frmData
     ''' Does not recalculate, because ActualizaCalculados writes txtMaxDispl itself and would
     ''' re-enter on every change.
     ''' </summary>
-    Private Sub txtFree_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMaxDispl.TextChanged
+    Private Sub txtMaxDispl_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMaxDispl.TextChanged
         comprueba_comas(Me.ActiveControl)
     End Sub
 

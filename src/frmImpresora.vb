@@ -98,7 +98,7 @@ Partial Friend Class frmImpresora
 		Dim b_left As Integer
 		Dim pen As New Pen(Color.Black)
 		Dim format As New StringFormat
-		Dim g As DataGridView
+		Dim grid As DataGridView
 		Dim t As Short
 		Dim s_cond As String
 		Dim row As DataGridViewRow
@@ -108,7 +108,7 @@ Partial Friend Class frmImpresora
 		fuente = New Font("Times", 8.25, FontStyle.Regular)
 		fuente_bold = New Font("Times", 8.25, FontStyle.Bold)
 		
-		g = frmMain.DefInstance.grd
+		grid = frmMain.DefInstance.grd
 		
 		' The header starts at 6% of the page height, and each text row advances 14 page units.
 		currentY = PrinterHeight * 0.06
@@ -145,8 +145,8 @@ Partial Friend Class frmImpresora
 			Exit Sub
 		End If
 		
-		For i As Short = 0 To g.Rows.Count - 1
-			row = g.Rows(i)
+		For i As Short = 0 To grid.Rows.Count - 1
+			row = grid.Rows(i)
 			gr.DrawString(row.Cells("name").Value, fuente, Brushes.Black, b_left, currentY)
 			gr.DrawString(row.Cells("averageK").Value, fuente, Brushes.Black, b_left + 230, currentY, format)
 			currentY = currentY + incY
@@ -161,7 +161,7 @@ Partial Friend Class frmImpresora
 		currentY = currentY + incY
 		
 		' conditions (s_cond)
-		s_cond = g.Text
+		s_cond = grid.Text
 		If s_cond <> "" Then
 			gr.DrawString(msg(10), fuente_bold, Brushes.Black, b_left, currentY)
 			currentY = currentY + incY
@@ -182,7 +182,7 @@ Partial Friend Class frmImpresora
 		gr.DrawLine(pen, b_left, currentY, b_left + 190, currentY)
 		anterior = currentY
 		'title
-		gr.DrawString(g.Rows(num_ensayo).Cells("name").Value, fuente_bold, Brushes.Black, b_left, currentY)
+		gr.DrawString(grid.Rows(num_ensayo).Cells("name").Value, fuente_bold, Brushes.Black, b_left, currentY)
 		currentY = currentY + incY
 		gr.DrawLine(pen, b_left, currentY, b_left + 190, currentY)
 		' print the header
@@ -346,9 +346,9 @@ Partial Friend Class frmImpresora
 
 	Private Sub frmImpresora_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
 		' The static flag makes this run only on the first activation.
-		Static j As Boolean
-		If j Then Exit Sub
-		j = True
+		Static ya_activado As Boolean
+		If ya_activado Then Exit Sub
+		ya_activado = True
 		
 		'sustituir preview por una versión nueva
 		ppv.Document = doc

@@ -247,11 +247,11 @@ Private Const inc_pos As Integer = 0
     ''' </summary>
     Public Sub mnGuardarComo_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnGuardarComo.Click
         If ensayos.Count = 0 Then Exit Sub
-        Dim ext As Short
-        Dim folder As System.Windows.Forms.SaveFileDialog = New System.Windows.Forms.SaveFileDialog
+        Dim pos As Short
+        Dim dialogo As System.Windows.Forms.SaveFileDialog = New System.Windows.Forms.SaveFileDialog
         Dim filen As String
         Dim row As System.Windows.Forms.DataGridViewRow
-        With folder
+        With dialogo
             .FileName = grd.Text
             .DefaultExt = "*.spr"
             .Title = msg(26)
@@ -263,8 +263,8 @@ Private Const inc_pos As Integer = 0
             On Error GoTo 0
             filen = Replace(.FileName, "/", "\")
             While InStr(filen, "\")
-                ext = InStr(filen, "\")
-                filen = Mid(filen, ext + 1)
+                pos = InStr(filen, "\")
+                filen = Mid(filen, pos + 1)
             End While
             If LCase(Mid(filen, Len(filen) - 3, 4)) = ".spr" Then filen = Mid(filen, 1, Len(filen) - 4)
             row = grd.Rows(num_ensayo)
@@ -486,8 +486,8 @@ Private Const inc_pos As Integer = 0
     End Sub
 
     Public Sub mnAbrir_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnAbrir.Click
-        Dim folder As System.Windows.Forms.OpenFileDialog = New System.Windows.Forms.OpenFileDialog
-        With folder
+        Dim dialogo As System.Windows.Forms.OpenFileDialog = New System.Windows.Forms.OpenFileDialog
+        With dialogo
             .FileName = ""
             .DefaultExt = "*.spr"
             .Title = msg(56)
@@ -973,33 +973,33 @@ error_abrir:
         ' Guarda los datos del ensayo actual
         If total_ensayos = 0 Then Exit Sub
         canal = ensayos.Item(num_ensayo + 1)
-        Dim virgules As String
-        Dim ext As Short
+        Dim extension As String
+        Dim atributos As Short
         Dim row As DataGridViewRow
         Dim fname As String
         Dim path As String
         path = CurDir()
-        virgules = IIf(excel_format, ".csv", ".spr")
+        extension = IIf(excel_format, ".csv", ".spr")
         If Microsoft.VisualBasic.Right(path, 1) <> "\" Then path = path & "\"
         row = grd.Rows(num_ensayo)
-        If Dir(path & nombre_antiguo & virgules) <> "" Then
-            ext = GetAttr(path & nombre_antiguo & virgules)
-            ' Bit 1 is the read-only attribute. It is cleared after the user agrees, and ext And
-            ' -2 keeps every other attribute.
-            If ext And 1 Then
+        If Dir(path & nombre_antiguo & extension) <> "" Then
+            atributos = GetAttr(path & nombre_antiguo & extension)
+            ' Bit 1 is the read-only attribute. It is cleared after the user agrees, and
+            ' atributos And -2 keeps every other attribute.
+            If atributos And 1 Then
                 If MsgBox(msg(65), MsgBoxStyle.Information + MsgBoxStyle.YesNo) =
                     MsgBoxResult.No Then
                     Exit Sub
                 Else
                     On Error GoTo cant_save
-                    SetAttr(path & nombre_antiguo & virgules, ext And -2)
+                    SetAttr(path & nombre_antiguo & extension, atributos And -2)
                     On Error GoTo 0
                 End If
             End If
-            Kill(path & nombre_antiguo & virgules)
+            Kill(path & nombre_antiguo & extension)
         End If
 
-        fname = path & row.Cells("name").Value & virgules
+        fname = path & row.Cells("name").Value & extension
         FileOpen(1, fname, OpenMode.Output, OpenAccess.Write)
 
         If excel_format Then
@@ -1293,28 +1293,28 @@ Errr:
     ''' An empty folder becomes C:\TMP\, created if needed. If ChDir fails, the second pass falls
     ''' back to that folder. The ByRef argument is updated too.
     ''' </summary>
-    Private Sub Cambiar_dir(ByRef dir_Renamed As String)
-        Dim pos_sig As Short
+    Private Sub Cambiar_dir(ByRef directorio As String)
+        Dim intento As Short
         ' Cambia el directorio por el directorio por defecto
-        For pos_sig = 1 To 2
-            If dir_Renamed = "" Then
-                dir_Renamed = "C:\TMP\"
+        For intento = 1 To 2
+            If directorio = "" Then
+                directorio = "C:\TMP\"
                 On Error Resume Next
-                MkDir(dir_Renamed)
+                MkDir(directorio)
                 On Error GoTo 0
             End If
             On Error Resume Next
-            ChDir(dir_Renamed)
+            ChDir(directorio)
             If Err.Number Then
                 MsgBox(Err.Description, MsgBoxStyle.Information)
-                dir_Renamed = ""
+                directorio = ""
             Else
                 Exit For
             End If
             On Error GoTo 0
         Next
-        ruta = dir_Renamed
-        Me.Text = "SpringAnalyzer. V0.5  " & dir_Renamed
+        ruta = directorio
+        Me.Text = "SpringAnalyzer. V0.5  " & directorio
     End Sub
 	
 
@@ -1586,11 +1586,11 @@ Errr:
     ''' </summary>
     Private Sub mnExport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnExport.Click
         If ensayos.Count = 0 Then Exit Sub
-        Dim ext As Short
-        Dim folder As System.Windows.Forms.SaveFileDialog = New System.Windows.Forms.SaveFileDialog
+        Dim pos As Short
+        Dim dialogo As System.Windows.Forms.SaveFileDialog = New System.Windows.Forms.SaveFileDialog
         Dim filen As String
         Dim row As System.Windows.Forms.DataGridViewRow
-        With folder
+        With dialogo
             row = grd.Rows(num_ensayo)
             .FileName = CStr(row.Cells("name").Value)
             .DefaultExt = "*.csv"
@@ -1603,8 +1603,8 @@ Errr:
             On Error GoTo 0
             filen = Replace(.FileName, "/", "\")
             While InStr(filen, "\")
-                ext = InStr(filen, "\")
-                filen = Mid(filen, ext + 1)
+                pos = InStr(filen, "\")
+                filen = Mid(filen, pos + 1)
             End While
             If LCase(Mid(filen, Len(filen) - 3, 4)) = ".csv" Then filen = Mid(filen, 1, Len(filen) - 4)
 
