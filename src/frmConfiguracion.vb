@@ -87,13 +87,12 @@ Friend Class frmConfiguracion
         If maxLength < 1 Then maxLength = 1
         invert_cell = chkInvert.CheckState
         ' Non-numeric text gives a step of 0.
-        position_step = CSng(Val(txtPosStep.Text))
+        position_step = Val(txtPosStep.Text)
         Me.Close()
     End Sub
 
     Private Sub frmConfiguracion_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Dim KeyCode As Short = eventArgs.KeyCode
-        Dim Shift As Short = eventArgs.KeyData \ &H10000
         If KeyCode = System.Windows.Forms.Keys.Escape Then
             Close()
         End If
@@ -127,8 +126,8 @@ Friend Class frmConfiguracion
                     .Cells(0).Value = CStr(i)
                     ' Only the low 24 bits are kept, so FromOle gets a plain colour value without
                     ' a high byte.
-                    .Cells(1).Style.BackColor = ColorTranslator.FromOle(ColorCanal(CShort(i - 1), 0) And &HFFFFFF)
-                    .Cells(2).Style.BackColor = ColorTranslator.FromOle(ColorCanal(CShort(i - 1), 1) And &HFFFFFF)
+                    .Cells(1).Style.BackColor = ColorTranslator.FromOle(ColorCanal(i - 1, 0) And &HFFFFFF)
+                    .Cells(2).Style.BackColor = ColorTranslator.FromOle(ColorCanal(i - 1, 1) And &HFFFFFF)
                 End With
             Next i
 

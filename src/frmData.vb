@@ -116,8 +116,6 @@ Friend Class frmData
     End Sub
 
     Private Sub txtTestName_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles txtTestName.Validating
-        Dim Cancel As Boolean = eventArgs.Cancel
-        'UPGRADE_WARNING: El evento txtTestName.Validating se desencadena cuando el valor de Cancel se ha cambiado en los programas de Visual Basic .NET. Haga clic aquí para obtener más información: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="1C864DF3-8C3E-476A-AEE8-4070FF10A138"'
         If ensayo < 0 Then Exit Sub
         ' For an existing test, the name is written to the grid and saved as soon as the field
         ' loses focus. New tests skip this.
@@ -125,23 +123,18 @@ Friend Class frmData
             .grd.Rows(ensayo).Cells("name").Value = txtTestName.Text
             .GuardarEnsayo(False)
         End With
-        eventArgs.Cancel = Cancel
     End Sub
 
     Private Sub txtComment_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles txtComment.Validating
-        Dim Cancel As Boolean = eventArgs.Cancel
-        'UPGRADE_WARNING: El evento txtComment.Validating se desencadena cuando el valor de Cancel se ha cambiado en los programas de Visual Basic .NET. Haga clic aquí para obtener más información: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="1C864DF3-8C3E-476A-AEE8-4070FF10A138"'
         If ensayo < 0 Then Exit Sub
         With frmMain.DefInstance
             .grd.Rows(ensayo).Cells("comment").Value = Replace(txtComment.Text, Chr(13) & Chr(10), "|")
             .GuardarEnsayo(False)
         End With
-        eventArgs.Cancel = Cancel
     End Sub
 
     Private Sub frmData_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Dim KeyCode As Short = eventArgs.KeyCode
-        Dim Shift As Short = eventArgs.KeyData \ &H10000
         If KeyCode = System.Windows.Forms.Keys.Escape Then
             Me.Close()
         End If

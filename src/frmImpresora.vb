@@ -206,10 +206,10 @@ Partial Friend Class frmImpresora
 				If position >= pos_next Then
 					
 					'print position
-					gr.DrawString(redondeo((position), dec_pos), fuente, Brushes.Black, b_left + 95, currentY, format)
+					gr.DrawString(redondeo(position, dec_pos), fuente, Brushes.Black, b_left + 95, currentY, format)
 					
 					' Force is divided by coef_force and shown with 2 decimals.
-					gr.DrawString(redondeo((canal(contador, 1) / coef_force), 2), fuente, Brushes.Black, b_left + 190, currentY, format)
+					gr.DrawString(redondeo(canal(contador, 1) / coef_force, 2), fuente, Brushes.Black, b_left + 190, currentY, format)
 					currentY = currentY + incY
 					
 					pos_next = position + position_step
@@ -238,9 +238,9 @@ Partial Friend Class frmImpresora
 		' MouseDown runs before DoubleClick, so a right-button double-click zooms out and any
 		' other button zooms in.
 		If derecho Then
-			ActualizaZoom((0.5))
+			ActualizaZoom(0.5)
 		Else
-			ActualizaZoom((2))
+			ActualizaZoom(2)
 		End If
 	End Sub
 
@@ -283,11 +283,11 @@ Partial Friend Class frmImpresora
 	End Sub
 	
 	Private Sub cmdZoomMenos_Click(ByVal sender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdZoomMenos.Click
-		ActualizaZoom((0.5))
+		ActualizaZoom(0.5)
 	End Sub
 	
 	Private Sub cmdZoomMas_Click(ByVal sender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdZoomMas.Click
-		ActualizaZoom((2))
+		ActualizaZoom(2)
 	End Sub
 	
 	Private Sub ActualizaZoom(ByVal factor As Single)
@@ -295,7 +295,7 @@ Partial Friend Class frmImpresora
 		' Zoom is kept between 10% and 1000%. For example, 0.9 × 2 shows "180%".
 		If ppv.Zoom < 0.1 Then ppv.Zoom = 0.1
 		If ppv.Zoom > 10 Then ppv.Zoom = 10
-		lblZoom.Text = redondeo(CDbl(ppv.Zoom) * 100, 1) & "%"
+		lblZoom.Text = redondeo(ppv.Zoom * 100, 1) & "%"
 		
 	End Sub
 	

@@ -45,7 +45,6 @@ Public Class frmLoadCell
     End Sub
     Private Sub frmLoadCell_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Dim KeyCode As Short = eventArgs.KeyCode
-        Dim Shift As Short = eventArgs.KeyData \ &H10000
         If KeyCode = System.Windows.Forms.Keys.Escape Then
             ' Leaving without OK also ends the live readings, as OK does.
             test = False

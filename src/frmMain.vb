@@ -222,10 +222,8 @@ Private Const inc_pos As Integer = 0
 
     End Sub
     Private Sub frmMain_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        Dim Cancel As Short = eventArgs.Cancel
         SaveWindow(Me)
         GuardarINI()
-        eventArgs.Cancel = Cancel
     End Sub
     ''' <summary>
     ''' Sends "S", the same command FinalEnsayo sends. Errors are ignored so the form closes even
@@ -364,9 +362,6 @@ Private Const inc_pos As Integer = 0
     End Sub
 
     Private Sub curva_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles curva.MouseMove
-        Dim Button As Short = eventArgs.Button \ &H100000
-        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
-
     End Sub
 
     Public Sub mnRun_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnRun.Click
@@ -731,7 +726,6 @@ error_abrir:
     ''' </summary>
     Private Sub ProcesarDato(ByRef ch As String, ByRef dato As Integer)
         Static k As Integer
-        Dim mm_correa As Single = 5
         Dim i As Integer
         Select Case ch
             Case "P"
@@ -839,8 +833,6 @@ error_abrir:
     ''' tests add nothing to MAX_POS, MAX_FORCE or MAX_K. This leaves num_ensayo on the last row.
     ''' </summary>
     Public Sub RedibujarGraficas(ByVal im As Image, ByVal gr As Graphics, Optional ByVal dibujar As Boolean = True)
-        Dim t As Double
-        t = Microsoft.VisualBasic.Timer
         Inicializar(dibujar)
         total_ensayos = grd.Rows.Count
         If total_ensayos > 0 Then
@@ -1036,7 +1028,6 @@ cant_save:
         ' añade un nuevo ensayo con el nombre dado
         Dim x As System.Windows.Forms.DataGridViewRow
         total_ensayos += 1
-        Dim num As Short = total_ensayos
         num_ensayo = total_ensayos - 1
         ' While cargando is set, the grid event handlers ignore the new row.
         cargando = True
@@ -1047,8 +1038,6 @@ cant_save:
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Nothing)
         End Try
         cargando = False
-        x = New System.Windows.Forms.DataGridViewRow
-
         x = grd.Rows(grd.Rows.Count - 1)
         ReDim canal(maxLength, 2)
         ensayos.Add(canal)
@@ -1201,8 +1190,6 @@ cant_save:
             velocidad = 0
             vuelta = 0
             estado_vuelta = True
-            ReDim canal(0, 0)
-
             canal = ensayos.Item(num_ensayo + 1)
             Dim row As DataGridViewRow = grd.Rows(num_ensayo)
 
@@ -1236,7 +1223,6 @@ cant_save:
         If maxpos > MAX_POS Then MAX_POS = maxpos
         If maxForce > MAX_FORCE Then MAX_FORCE = maxForce
         If maxk > MAX_K Then MAX_K = maxk
-        averageK /= contador + 1
         averageK = 0
         ' The rate is the force change divided by the position change between the start and end
         ' points. It stays 0 when the two points coincide.
