@@ -38,7 +38,7 @@ Friend Class frmConfiguracion
             a = Dir()
         End While
 
-        Frame1.Text = "SpringAnalyzer-1 V0.5"
+        Frame1.Text = "SpringAnalyzer-1 V" & version_software
         txtPotentiometer.Text = pot_len
         txtMaxLength.Text = VB.Str(maxLength)
         _optUnidades_0.Checked = (units = 0)

@@ -344,7 +344,7 @@ Private Const inc_pos As Integer = 0
                         FinalEnsayo()
                     Else
                         If MsgBox(msg(50),
-                            MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, "SpringAnalyzer") = vbYes Then
+                            MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo, app_name) = vbYes Then
                             Me.Close()
                             Exit Sub
                         End If
@@ -940,8 +940,8 @@ error_abrir:
     ''' </summary>
     Private Function Cabecera() As String
         Dim row As DataGridViewRow = grd.Rows(num_ensayo)
-        Dim s As String = "SpringAnalyzer OCT-28-2013" & Chr(13) & Chr(10)
-        s = s & "version=0.5" & Chr(13) & Chr(10)
+        Dim s As String = app_name & " " & fecha_software & Chr(13) & Chr(10)
+        s = s & "version=" & version_software & Chr(13) & Chr(10)
         s = s & "max_force=" & row.Cells("maxforce").Value & Chr(13) & Chr(10)
         s = s & "comments=" & row.Cells("comment").Value & Chr(13) & Chr(10)
         s = s & "datetime=" & row.Cells("date").Value & Chr(13) & Chr(10)
@@ -1300,7 +1300,7 @@ Errr:
             On Error GoTo 0
         Next
         ruta = directorio
-        Me.Text = "SpringAnalyzer. V0.5  " & directorio
+        Me.Text = app_name & ". V" & version_software & "  " & directorio
     End Sub
 	
 
