@@ -650,16 +650,16 @@ error_abrir:
 	
     ''' <summary>
     ''' Reads the device stream one byte at a time. The static n tracks the position inside a
-    ''' three-byte frame: a tag byte 'P' or 'C', then the low byte, then the high byte. Because n is
-    ''' static, a frame split across ticks carries on at the next tick. Any exception ends the tick
-    ''' silently.
+    ''' three-byte frame: a tag byte 'P' or 'C', then the low byte, then the high byte. Because n and
+    ''' the bytes read so far are static, a frame split across ticks carries on at the next tick. Any
+    ''' exception ends the tick silently.
     ''' </summary>
     Private Sub tmrReadCommPort_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrReadCommPort.Tick
         tmrReadCommPort.Interval = 500
         Static n As Short
-        Dim static_ch As String
-        Dim static_count As Integer
-        Dim static_HL As Byte
+        Static static_ch As String
+        Static static_count As Integer
+        Static static_HL As Byte
         Dim buffer() As Byte
         Dim ch As String
         Dim hasta As Date

@@ -48,6 +48,15 @@ Public Class SerieTests
             End While
             Assert.Equal({512L, 31000L}, {modulo.position, modulo.cell})
             Assert.Equal(modulo.msg(61), EnUI(Function() Main.estado.Panels(3).Text))
+            ' A frame whose last byte comes after a tick is read whole at the next: 'C' 30000.
+            write(fd, {AscW("C"), &H30}, New IntPtr(2))
+            Threading.Thread.Sleep(1200)
+            write(fd, {&H75}, New IntPtr(1))
+            hasta = Now.AddSeconds(5)
+            While Now < hasta AndAlso modulo.cell <> 30000
+                Threading.Thread.Sleep(100)
+            End While
+            Assert.Equal(30000L, modulo.cell)
             ' An identification line cut before its enter, as when the cable is pulled, leaves the
             ' window answering.
             Dim cortada = Text.Encoding.ASCII.GetBytes("#SPR cut")
