@@ -1026,7 +1026,7 @@ cant_save:
     ''' </summary>
     Public Function añadirEnsayo(ByRef nombre As String) As DataGridViewRow
         ' añade un nuevo ensayo con el nombre dado
-        Dim x As System.Windows.Forms.DataGridViewRow
+        Dim row As System.Windows.Forms.DataGridViewRow
         total_ensayos += 1
         num_ensayo = total_ensayos - 1
         ' While cargando is set, the grid event handlers ignore the new row.
@@ -1038,27 +1038,27 @@ cant_save:
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Nothing)
         End Try
         cargando = False
-        x = grd.Rows(grd.Rows.Count - 1)
+        row = grd.Rows(grd.Rows.Count - 1)
         ReDim canal(maxLength, 2)
         ensayos.Add(canal)
-        x.Cells("see").Value = True
-        x.Cells("name").Value = nombre
-        x.Cells("comment").Value = new_comment
-        x.Cells("averageK").Value = ""
-        x.Cells("maxforce").Value = ""
-        x.Cells("spring_len").Value = redondeo(new_springlen, 1)
-        x.Cells("coil_count").Value = redondeo(new_coil_count, 1)
-        x.Cells("wire_dia").Value = redondeo(new_wire_dia, 1)
-        x.Cells("pct_start").Value = redondeo(new_pct_start, 1)
-        x.Cells("start_pos").Value = redondeo(new_start_pos, 1)
-        x.Cells("pct_end").Value = redondeo(new_pct_end, 1)
-        x.Cells("end_pos").Value = redondeo(new_end_pos, 1)
-        x.Cells("preload").Value = 0
-        x.Cells("date").Value = Now
-        x.Cells("units").Value = str_pos
+        row.Cells("see").Value = True
+        row.Cells("name").Value = nombre
+        row.Cells("comment").Value = new_comment
+        row.Cells("averageK").Value = ""
+        row.Cells("maxforce").Value = ""
+        row.Cells("spring_len").Value = redondeo(new_springlen, 1)
+        row.Cells("coil_count").Value = redondeo(new_coil_count, 1)
+        row.Cells("wire_dia").Value = redondeo(new_wire_dia, 1)
+        row.Cells("pct_start").Value = redondeo(new_pct_start, 1)
+        row.Cells("start_pos").Value = redondeo(new_start_pos, 1)
+        row.Cells("pct_end").Value = redondeo(new_pct_end, 1)
+        row.Cells("end_pos").Value = redondeo(new_end_pos, 1)
+        row.Cells("preload").Value = 0
+        row.Cells("date").Value = Now
+        row.Cells("units").Value = str_pos
         cargando = False
         estado.Panels(1).Text = total_ensayos & " ensayos"
-        Return x
+        Return row
     End Function
 
     Private Sub CambiarColores()
